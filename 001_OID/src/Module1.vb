@@ -160,7 +160,7 @@ Public Sprache As Integer
         Dim aFile As String
         Dim bFile As Object
         Dim cFile As String
-        aFile = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+        aFile = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
 
         ' Prüfung ob letztes Zeichen "\" als Pfadende
         bFile = Mid(aFile, Len(aFile))

@@ -711,7 +711,7 @@ Public Class Form1
                 cregion = 72
                 rregion = 54
             End If
-            Dim bm2 As New Bitmap(cregion, rregion)
+            Dim bm2 As New Bitmap(CInt(cregion), CInt(rregion))
             Dim Covering_Rectangle As New Rectangle(0, 0, bm1.Width, bm1.Height)
             Dim Displayed_Rectangle As Rectangle
             ' Landscape sources are stretched to fill the whole target, whatever their ratio.

@@ -1,0 +1,18 @@
+Public Class Form3
+    ' The settings r1 and c1, saved with speichern.
+    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        CheckBox1.Checked = r1
+        CheckBox2.Checked = c1
+        If Sprache = 0 Then Exit Sub
+        Me.Text = "Settings"
+        CheckBox1.Text = "Save pictures at 320x240"
+        CheckBox2.Text = "Open the contact when selected"
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        r1 = CheckBox1.Checked
+        c1 = CheckBox2.Checked
+        speichern()
+        Me.Close()
+    End Sub
+End Class
