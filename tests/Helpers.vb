@@ -94,9 +94,11 @@ Module Helpers
                End Sub
     End Function
 
-    ' Types a file's path into a file dialog and confirms it.
+    ' Types a file's path into a file dialog and confirms it, once Mono's dialog has drawn the
+    ' thumbnails of the folder: confirming before that can deadlock it.
     Function Choose(file As String, button As String) As Action(Of Form)
         Return Sub(dialog)
+                   Pump(Function() False, 2)
                    AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                    Press(button)(dialog)
                End Sub
