@@ -70,7 +70,10 @@ Namespace Microsoft.WindowsMobile.PocketOutlook
         Public ReadOnly Property Picture As Bitmap
             Get
                 If Not File.Exists(PictureFile) Then Return Nothing
-                Return New Bitmap(New MemoryStream(File.ReadAllBytes(PictureFile)))
+                ' A copy made in memory: Mono's PictureBox only redraws at once for such a bitmap.
+                Using loaded As New Bitmap(New MemoryStream(File.ReadAllBytes(PictureFile)))
+                    Return New Bitmap(loaded)
+                End Using
             End Get
         End Property
 
