@@ -21,15 +21,20 @@ Public Class PicturePhoneTests
         Assert.Equal({"Person 1", "Person 2", "Person 4"}, Names(form))
         Assert.Equal(3, form.ImageList1.Images.Count)
         Assert.Equal("4|5", form.Label1.Text)
-        Assert.Equal({"3", "0", "1", "3"}, File.ReadAllLines(contactsIni))
+        Assert.Equal({"3", "0", "1", "3", "5"}, File.ReadAllLines(contactsIni))
     End Sub
 
     <Fact>
     Public Sub NextStartTakesThePositionsFromContactsIni()
-        File.WriteAllLines(contactsIni, {"2", "4", "0"})
+        File.WriteAllLines(contactsIni, {"2", "4", "0", "5"})
         Dim form = StartPicturePhone()
         Assert.Equal({"Person 5", "Person 1"}, Names(form))
         Assert.Equal("2|5", form.Label1.Text)
+        ' A contact removed while the program is closed makes the saved positions stale.
+        form.Close()
+        File.Delete(Path.Combine(PimFolder, "1.contact"))
+        form = StartPicturePhone()
+        Assert.Equal({"Person 2", "Person 4", "Person 5"}, Names(form))
     End Sub
 
     <Fact>
@@ -81,12 +86,12 @@ Public Class PicturePhoneTests
 
     <Fact>
     Public Sub MenuRefreshRescansTheStore()
-        File.WriteAllLines(contactsIni, {"1", "4"})
+        File.WriteAllLines(contactsIni, {"1", "4", "5"})
         Dim form = StartPicturePhone()
         Picture(Path.Combine(PimFolder, "3.jpg"), 72, 54, Color.Blue)
         form.MenuItem8.PerformClick()
         Assert.Equal({"Person 1", "Person 2", "Person 3"}, Names(form))
-        Assert.Equal({"3", "0", "1", "2"}, File.ReadAllLines(contactsIni))
+        Assert.Equal({"3", "0", "1", "2", "5"}, File.ReadAllLines(contactsIni))
     End Sub
 
     <Fact>
@@ -260,13 +265,13 @@ Public Class PicturePhoneTests
 
     <Fact>
     Public Sub ExitSavesThePositions()
-        File.WriteAllLines(contactsIni, {"2", "4", "0"})
+        File.WriteAllLines(contactsIni, {"2", "4", "0", "5"})
         Dim form = StartPicturePhone()
         Tap(form, form.ListView1, 0)
         Answer(Press("Yes"))
         form.MenuItem6.PerformClick()
         form.MenuItem1.PerformClick()
         Assert.True(form.IsDisposed)
-        Assert.Equal({"1", "0"}, File.ReadAllLines(contactsIni))
+        Assert.Equal({"1", "0", "5"}, File.ReadAllLines(contactsIni))
     End Sub
 End Class

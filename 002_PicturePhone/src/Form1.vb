@@ -113,7 +113,9 @@ Public Class Form1
         Dim rest As Object
         Dim cr As Object
         Dim countx As Object = ct.Count
-        ' Timer2 compares the live count with this value every 2000 ms.
+        ' The positions from contacts.ini stand only while the contact count saved with them is
+        ' the live count. Timer2 compares the live count with this value every 2000 ms.
+        If countx <> maxcount Then ReDim cxx(0)
         maxcount = countx
         Dim msg As Object = Chr(13) & Chr(10)
         Dim text1 As Object
@@ -328,6 +330,7 @@ Public Class Form1
         Dim outlook As New OutlookSession()
         Dim myContact As Contact
         ind = ListView1.SelectedIndices(0)
+        If Err.Number Then Exit Sub
         hwe = ListView1.Items(ind).SubItems(1).Text
         Dim txt As Object = ListView1.Items(ind).Text
         Dim yj As Object
@@ -539,6 +542,7 @@ Public Class Form1
         Dim outlook As New OutlookSession()
         Dim ct As ContactCollection = outlook.Contacts.Items
         Dim countx As Object = ct.Count
+        outlook.Dispose()
         If countx <> maxcount Then
             ReDim cxx(0)
             kontakte()
@@ -688,6 +692,7 @@ Public Class Form1
         Dim index As Integer
         Dim outlook As New OutlookSession()
         index = ListView1.SelectedIndices(0)
+        If Err.Number Then Exit Sub
         Dim hwe = ListView1.Items(index).SubItems(1).Text
         myContact = outlook.Contacts.Items(hwe)
         Dim myPictureDialog As New SelectPictureDialog()
@@ -737,6 +742,8 @@ Public Class Form1
             theSolidBrush = New SolidBrush(Color.Gray)
             grotto.FillRectangle(theSolidBrush, 0, 0, cregion, rregion)
             grotto.DrawImage(bm1, Displayed_Rectangle, Covering_Rectangle, GraphicsUnit.Pixel)
+            theSolidBrush.Dispose()
+            grotto.Dispose()
 
             ' SetPicture takes a file path, so the rendered bitmap is written to temp.jpg first.
             ' That file is overwritten on every change.
@@ -846,14 +853,15 @@ Public Class Form1
         Pfad = apath()
         Dim nx As Object = Pfad & "contacts.ini"
         ' contacts.ini holds the item count on the first line, then one collection position per
-        ' line. An empty list writes 0, which readlist turns into cxx(0), so the next start does a
-        ' full scan.
+        ' line, then the contact count of the scan. An empty list writes 0, which readlist turns
+        ' into cxx(0), so the next start does a full scan.
         Reader = System.IO.File.CreateText(nx)
         Reader.WriteLine(c1)
         Dim i As Integer
         For i = 0 To c1 - 1
             Reader.WriteLine(ListView1.Items(i).SubItems(1).Text)
         Next
+        Reader.WriteLine(maxcount)
         Reader.Flush()
         Reader.Close()
     End Sub
@@ -872,6 +880,7 @@ Public Class Form1
         For i = 0 To c1 - 1
             cxx(i) = Reader.ReadLine
         Next
+        maxcount = Reader.ReadLine
         Reader.Close()
     End Sub
 

@@ -11,7 +11,8 @@ Module Module2
     Public Pfad As String
     ' Collection positions read from contacts.ini, one slot more than the saved count.
     Public cxx() As Integer
-    ' The contact count of the last scan, which Timer2 compares with the live count.
+    ' The contact count of the last scan, or the one saved with contacts.ini until kontakte runs.
+    ' Timer2 compares it with the live count.
     Public maxcount As Integer
     Public app As String
     Public ver As String
