@@ -160,12 +160,12 @@ Public Class Form1
                     ' image. So ImageIndex, the ListView position and the ImageList1 slot stay
                     ' equal, and refreshitem2 relies on this.
                     ix.ImageIndex = ii
-                    Dim webIdp2 As String = CType(ct(index1), PimItem).ItemId.ToString
+                    Dim oid As String = CType(ct(index1), PimItem).ItemId.ToString
                     ' SubItems(1) keeps the contact's position in outlook.Contacts.Items, and the
                     ' other handlers pass it back to Items() to find the contact. SubItems(2)
                     ' keeps its ItemId, which the beam handler writes to oid.ini.
                     ix.SubItems.Add(index1)
-                    ix.SubItems.Add(webIdp2)
+                    ix.SubItems.Add(oid)
                 End If
             Next index1
             ' Saving right after a full scan lets the next start take the shorter loop below.
@@ -192,9 +192,9 @@ Public Class Form1
                 ix.Text = text1
                 ImageList1.Images.Add(ct(dx).Picture)
                 ix.ImageIndex = ii
-                Dim webIdp2 As String = CType(ct(dx), PimItem).ItemId.ToString
+                Dim oid As String = CType(ct(dx), PimItem).ItemId.ToString
                 ix.SubItems.Add(dx)
-                ix.SubItems.Add(webIdp2)
+                ix.SubItems.Add(oid)
             Next index1
         End If
         Label1.Text = CStr(ii + 1) & "|" & countx
@@ -208,12 +208,12 @@ Public Class Form1
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         On Error Resume Next
         Dim ind As Object
-        Dim hwe As Object
+        Dim position As Object
         Dim outlook As New OutlookSession()
         Dim myContact As Contact
         ind = ListView1.SelectedIndices(0)
-        hwe = ListView1.Items(ind).SubItems(1).Text
-        myContact = outlook.Contacts.Items(hwe)
+        position = ListView1.Items(ind).SubItems(1).Text
+        myContact = outlook.Contacts.Items(position)
         Dim Itemx As PimItem = myContact
         Itemx.ShowDialog()
         Me.Refresh()
@@ -240,12 +240,12 @@ Public Class Form1
         ProgressBar1.Left = ListView2.Left
         ProgressBar1.Width = ListView2.Width
         Dim ind As Object
-        Dim hwe As Object
+        Dim position As Object
         Dim outlook As New OutlookSession()
         Dim myContact As Contact
         ind = ListView1.SelectedIndices(0)
-        hwe = ListView1.Items(ind).SubItems(1).Text
-        myContact = outlook.Contacts.Items(hwe)
+        position = ListView1.Items(ind).SubItems(1).Text
+        myContact = outlook.Contacts.Items(position)
         PictureBox1.Image = myContact.Picture
 
         ' Shows the stored picture size, for example "72x54" for a picture set at the small size.
@@ -326,19 +326,19 @@ Public Class Form1
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         On Error Resume Next
         Dim ind As Object
-        Dim hwe As Object
+        Dim position As Object
         Dim outlook As New OutlookSession()
         Dim myContact As Contact
         ind = ListView1.SelectedIndices(0)
         If Err.Number Then Exit Sub
-        hwe = ListView1.Items(ind).SubItems(1).Text
+        position = ListView1.Items(ind).SubItems(1).Text
         Dim txt As Object = ListView1.Items(ind).Text
         Dim yj As Object
         If Sprache = 0 Then yj = MsgBox("Wollen Sie den Eintrag '" & txt & "' wirklich löschen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Löschen...")
         If Sprache = 1 Then yj = MsgBox("Would you like delete this entry: '" & txt & "' ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete...")
         If yj = vbNo Then Exit Sub
         Power = False
-        myContact = outlook.Contacts.Items(hwe)
+        myContact = outlook.Contacts.Items(position)
         myContact.Delete()
         ListView1.Items.RemoveAt(ind)
         ListView2.Visible = False
@@ -448,13 +448,13 @@ Public Class Form1
         Dim ii As Integer = -1
         Dim countx As Object = ct.Count
         Dim cr As Object
-        Dim cuc As Object
+        Dim rest As Object
         Dim msg As Object = Chr(13) & Chr(10)
         ImageList1.Images.Clear()
         For i = 0 To countx - 1
             cr = (i + 1) * 100 / countx
-            cuc = cr Mod 1
-            If cuc = 0 Then ProgressBar1.Value = cr
+            rest = cr Mod 1
+            If rest = 0 Then ProgressBar1.Value = cr
             Dim pic As Object = ct(i).Picture
             If pic <> Nothing Then
                 ii = ii + 1
@@ -552,18 +552,18 @@ Public Class Form1
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         On Error Resume Next
         Dim ind As Object, index As Object
-        Dim msg As Object
+        Dim yn As Object
         Me.Refresh()
         ind = ListView2.SelectedIndices(0)
         Dim nr As Object = ListView2.Items(ind).Text
         index = ListView2.Items(ind).ImageIndex
         If index <> 6 Then
-            If Sprache = 0 Then msg = MsgBox("Möchten Sie diese Nummer: " & nr & " als DTMF Ton wählen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "DTMF Wahl...")
-            If Sprache = 1 Then msg = MsgBox("Would you like dial this number: " & nr & " as DTMF Tone?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "DTMF Call...")
+            If Sprache = 0 Then yn = MsgBox("Möchten Sie diese Nummer: " & nr & " als DTMF Ton wählen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "DTMF Wahl...")
+            If Sprache = 1 Then yn = MsgBox("Would you like dial this number: " & nr & " as DTMF Tone?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "DTMF Call...")
         Else
             Exit Sub
         End If
-        If msg = vbNo Then Exit Sub
+        If yn = vbNo Then Exit Sub
         Dim sleeptime As Object
         ' Parentheses are dropped and "+" becomes "00". Spaces, dashes and other characters fall
         ' through the Select below and are skipped. Example: "+49 (30) 123" dials 0 0 4 9 3 0 1 2
@@ -674,13 +674,13 @@ Public Class Form1
     Private Sub MenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         On Error Resume Next
         Dim ind As Object = ListView1.SelectedIndices(0)
-        Dim index As Object = ListView1.Items(ind).SubItems(2).Text
+        Dim oid As Object = ListView1.Items(ind).SubItems(2).Text
         Dim nx As Object = Pfad & "oid.ini"
         ' The file is closed before oid.exe starts, so both lines are written when it runs:
         ' "ircont" and the contact's ItemId.
         Dim p1 As System.IO.StreamWriter = System.IO.File.CreateText(nx)
         p1.WriteLine("ircont")
-        p1.WriteLine(index)
+        p1.WriteLine(oid)
         p1.Flush()
         p1.Close()
         Shellx(Pfad & "oid.exe", "")
@@ -693,31 +693,31 @@ Public Class Form1
         Dim outlook As New OutlookSession()
         index = ListView1.SelectedIndices(0)
         If Err.Number Then Exit Sub
-        Dim hwe = ListView1.Items(index).SubItems(1).Text
-        myContact = outlook.Contacts.Items(hwe)
+        Dim position = ListView1.Items(index).SubItems(1).Text
+        myContact = outlook.Contacts.Items(position)
         Dim myPictureDialog As New SelectPictureDialog()
         myPictureDialog.ShowDialog()
-        Dim key1 As String = myPictureDialog.FileName.ToString
-        If Not key1 = "" Then
+        Dim fileName As String = myPictureDialog.FileName.ToString
+        If Not fileName = "" Then
             Me.Refresh()
             mouse(11)
-            Dim bm1 As New Bitmap(key1)
+            Dim bm1 As New Bitmap(fileName)
             Dim theSolidBrush As SolidBrush
-            Dim cmatch As Object = bm1.Width
-            Dim rmatch As Object = bm1.Height
-            Dim aspect As Object = cmatch / rmatch
-            Dim cregion As Object
-            Dim rregion As Object
+            Dim sourceWidth As Object = bm1.Width
+            Dim sourceHeight As Object = bm1.Height
+            Dim aspect As Object = sourceWidth / sourceHeight
+            Dim targetWidth As Object
+            Dim targetHeight As Object
             ' The target is 320x240 when r1 is True, otherwise 72x54.
             If r1 = True Then
-                cregion = 320
-                rregion = 240
+                targetWidth = 320
+                targetHeight = 240
             Else
-                cregion = 72
-                rregion = 54
+                targetWidth = 72
+                targetHeight = 54
             End If
-            Dim bm2 As New Bitmap(CInt(cregion), CInt(rregion))
-            Dim Covering_Rectangle As New Rectangle(0, 0, bm1.Width, bm1.Height)
+            Dim bm2 As New Bitmap(CInt(targetWidth), CInt(targetHeight))
+            Dim Source_Rectangle As New Rectangle(0, 0, bm1.Width, bm1.Height)
             Dim Displayed_Rectangle As Rectangle
             ' Landscape sources are stretched to fill the whole target, whatever their ratio.
             ' Portrait or square sources keep their ratio at full height and are centred, with the
@@ -726,37 +726,37 @@ Public Class Form1
             If aspect > 1 Then
                 Displayed_Rectangle.X = 0
                 Displayed_Rectangle.Y = 0
-                Displayed_Rectangle.Width = cregion
-                Displayed_Rectangle.Height = rregion
+                Displayed_Rectangle.Width = targetWidth
+                Displayed_Rectangle.Height = targetHeight
             Else
-                Displayed_Rectangle.X = (cregion - (rregion * aspect)) / 2
+                Displayed_Rectangle.X = (targetWidth - (targetHeight * aspect)) / 2
                 Displayed_Rectangle.Y = 0
-                Displayed_Rectangle.Width = rregion * aspect
-                Displayed_Rectangle.Height = rregion
+                Displayed_Rectangle.Width = targetHeight * aspect
+                Displayed_Rectangle.Height = targetHeight
             End If
 
 
-            Dim filemapx As String = Pfad & "temp.jpg"
+            Dim tempFile As String = Pfad & "temp.jpg"
             PictureBox1.Image = bm2
-            Dim grotto As Graphics = Graphics.FromImage(bm2)
+            Dim graphic As Graphics = Graphics.FromImage(bm2)
             theSolidBrush = New SolidBrush(Color.Gray)
-            grotto.FillRectangle(theSolidBrush, 0, 0, cregion, rregion)
-            grotto.DrawImage(bm1, Displayed_Rectangle, Covering_Rectangle, GraphicsUnit.Pixel)
+            graphic.FillRectangle(theSolidBrush, 0, 0, targetWidth, targetHeight)
+            graphic.DrawImage(bm1, Displayed_Rectangle, Source_Rectangle, GraphicsUnit.Pixel)
             theSolidBrush.Dispose()
-            grotto.Dispose()
+            graphic.Dispose()
 
             ' SetPicture takes a file path, so the rendered bitmap is written to temp.jpg first.
             ' That file is overwritten on every change.
-            PictureBox1.Image.Save(filemapx, System.Drawing.Imaging.ImageFormat.Jpeg)
+            PictureBox1.Image.Save(tempFile, System.Drawing.Imaging.ImageFormat.Jpeg)
 
-            myContact.SetPicture(filemapx)
+            myContact.SetPicture(tempFile)
             Me.Refresh()
             bm2.Dispose()
             bm1.Dispose()
-            grotto = Nothing
+            graphic = Nothing
             ' bm2 was disposed above while still shown, so the picture box gets a fresh bitmap
             ' loaded from temp.jpg.
-            PictureBox1.Image = New Bitmap(filemapx)
+            PictureBox1.Image = New Bitmap(tempFile)
             ' index is the ListView position here, which equals the image slot in ImageList1.
             refreshitem2(index)
             mouse(0)
@@ -794,26 +794,26 @@ Public Class Form1
 
     Sub ansichtx()
         Dim size1 As System.Drawing.Size
-        Dim cmatch As Object
+        Dim iconHeight As Object
         If ansicht = 1 Then
             Dim fnt As New Font("Tahoma", 14, FontStyle.Bold)
             ListView1.Font = fnt
             ListView1.View = View.Details
-            cmatch = 32
+            iconHeight = 32
         Else
             Dim fnt As New Font("Tahoma", 8, FontStyle.Bold)
             ListView1.Font = fnt
             ListView1.View = View.LargeIcon
-            cmatch = 48
-            If quer() = True Then cmatch = 42
+            iconHeight = 48
+            If quer() = True Then iconHeight = 42
         End If
         If vga() = True Then
-            cmatch = cmatch * 2
+            iconHeight = iconHeight * 2
         End If
-        size1.Height = cmatch
+        size1.Height = iconHeight
         ' Thumbnails are 1.3 times as wide as they are high. Example: icon view on VGA in
         ' landscape gives 42 * 2 = 84 high and 109.2, stored as 109, wide.
-        size1.Width = cmatch * 1.3
+        size1.Width = iconHeight * 1.3
         ImageList1.ImageSize = size1
         ' ImageList3 must keep ImageList1's size because refreshitem2 copies images through it.
         ImageList3.ImageSize = size1
@@ -848,36 +848,36 @@ Public Class Form1
 
     Sub savelist()
         On Error Resume Next
-        Dim Reader As System.IO.StreamWriter
-        Dim c1 As Object = ListView1.Items.Count
+        Dim Writer As System.IO.StreamWriter
+        Dim itemCount As Object = ListView1.Items.Count
         Pfad = apath()
         Dim nx As Object = Pfad & "contacts.ini"
         ' contacts.ini holds the item count on the first line, then one collection position per
         ' line, then the contact count of the scan. An empty list writes 0, which readlist turns
         ' into cxx(0), so the next start does a full scan.
-        Reader = System.IO.File.CreateText(nx)
-        Reader.WriteLine(c1)
+        Writer = System.IO.File.CreateText(nx)
+        Writer.WriteLine(itemCount)
         Dim i As Integer
-        For i = 0 To c1 - 1
-            Reader.WriteLine(ListView1.Items(i).SubItems(1).Text)
+        For i = 0 To itemCount - 1
+            Writer.WriteLine(ListView1.Items(i).SubItems(1).Text)
         Next
-        Reader.WriteLine(maxcount)
-        Reader.Flush()
-        Reader.Close()
+        Writer.WriteLine(maxcount)
+        Writer.Flush()
+        Writer.Close()
     End Sub
 
     Sub readlist()
         On Error Resume Next
         Pfad = apath()
         Dim Reader As System.IO.StreamReader
-        Dim c1 As Object
+        Dim itemCount As Object
         Dim nx As Object = Pfad & "contacts.ini"
         Reader = System.IO.File.OpenText(nx)
-        c1 = Reader.ReadLine
+        itemCount = Reader.ReadLine
         Dim i As Integer
         ' One slot more than the count, so cxx.Length - 1 in kontakte yields the count.
-        ReDim cxx(c1)
-        For i = 0 To c1 - 1
+        ReDim cxx(itemCount)
+        For i = 0 To itemCount - 1
             cxx(i) = Reader.ReadLine
         Next
         maxcount = Reader.ReadLine
@@ -888,24 +888,24 @@ Public Class Form1
         On Error Resume Next
         SaveFileDialog1.Filter = "*.jpg|*.jpg"
         SaveFileDialog1.ShowDialog()
-        Dim key As String = SaveFileDialog1.FileName
-        If Not key = "" Then
+        Dim fileName As String = SaveFileDialog1.FileName
+        If Not fileName = "" Then
             ' The extension is added only when the whole path contains no dot.
-            If InStr(key, ".") = 0 Then key += ".jpg"
-            PictureBox1.Image.Save(key, System.Drawing.Imaging.ImageFormat.Jpeg)
+            If InStr(fileName, ".") = 0 Then fileName += ".jpg"
+            PictureBox1.Image.Save(fileName, System.Drawing.Imaging.ImageFormat.Jpeg)
         End If
     End Sub
 
     Sub bildloeschen()
         Dim outlook As New OutlookSession()
         Dim ix As Object = ListView1.SelectedIndices(0)
-        Dim hwe As Object = ListView1.Items(ix).SubItems(1).Text
+        Dim position As Object = ListView1.Items(ix).SubItems(1).Text
         Dim yn As Object
         If Sprache = 0 Then yn = MsgBox("Wollen Sie das Bild löschen?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Bild löschen...")
         If Sprache = 1 Then yn = MsgBox("Would you like delete this picture?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Delete Picture...")
         If yn = vbNo Then Exit Sub
         Dim myContact As Contact
-        myContact = outlook.Contacts.Items(hwe)
+        myContact = outlook.Contacts.Items(position)
         ' Replaces the picture with the file \leer.jpg. The full rescan afterwards rebuilds the
         ' list and the image slots.
         myContact.SetPicture("\leer.jpg")
