@@ -116,7 +116,7 @@ Public Class PicturePhoneTests
             Assert.Equal(New Size(72, 54), stored.Size)
             Assert.InRange(stored.GetPixel(2, 27).B, 200, 255)
         End Using
-        Picture_Phone.Module2.r1 = True
+        Picture_Phone.Module2.highResolution = True
         Answer(Choose(Picture(Path.Combine(Bin, "portrait.jpg"), 300, 400, Color.Blue), "Open"))
         form.MenuItem34.PerformClick()
         Using stored As New Bitmap(Path.Combine(PimFolder, "1.jpg"))
@@ -226,7 +226,7 @@ Public Class PicturePhoneTests
                End Sub)
         form.MenuItem38.PerformClick()
         form.Close()
-        Picture_Phone.Module2.c1 = False ' as in a new process
+        Picture_Phone.Module2.openOnSelect = False ' as in a new process
         form = StartPicturePhone()
         Answer(Edit())
         Tap(form, form.ListView1, 0)

@@ -40,7 +40,7 @@ Public Class Form1
         Share = True
         ' Pfad must be set before the settings and the saved list are read. The form is shown and
         ' painted before the scan so the progress bar is visible. readlist must run before
-        ' kontakte, which reads cxx.
+        ' kontakte, which reads savedPositions.
         Pfad = apath()
         initsprache()
         lesenx()
@@ -115,7 +115,7 @@ Public Class Form1
         Dim countx As Object = ct.Count
         ' The positions from contacts.ini stand only while the contact count saved with them is
         ' the live count. Timer2 compares the live count with this value every 2000 ms.
-        If countx <> maxcount Then ReDim cxx(0)
+        If countx <> maxcount Then ReDim savedPositions(0)
         maxcount = countx
         Dim msg As Object = Chr(13) & Chr(10)
         Dim text1 As Object
@@ -128,11 +128,11 @@ Public Class Form1
         PictureBox1.Visible = False
         Me.Refresh()
 
-        ' cxx holds the collection positions read from contacts.ini. readlist makes it one slot
-        ' larger than the saved count, so Length - 1 equals that count. ReDim cxx(0) gives Length
-        ' 1 and j1 = 0, which forces the full scan below. Example: a file listing 5 positions
-        ' gives cxx(5), Length 6, j1 = 5.
-        j1 = cxx.Length - 1
+        ' savedPositions holds the collection positions read from contacts.ini. readlist makes it
+        ' one slot larger than the saved count, so Length - 1 equals that count. ReDim
+        ' savedPositions(0) gives Length 1 and j1 = 0, which forces the full scan below. Example: a
+        ' file listing 5 positions gives savedPositions(5), Length 6, j1 = 5.
+        j1 = savedPositions.Length - 1
         If j1 <= 0 Then
             For index1 = 0 To countx - 1
                 ' The bar moves only when the percentage is a whole number. Example: with 40
@@ -180,7 +180,7 @@ Public Class Form1
                 If rest = 0 Then
                     ProgressBar1.Value = cr
                 End If
-                dx = cxx(index1)
+                dx = savedPositions(index1)
                 text1 = ct(dx).FileAs
                 ii = ii + 1
                 Label1.Text = CStr(ii + 1) & "|" & countx
@@ -288,7 +288,7 @@ Public Class Form1
         If Not txt = "" Then list2(txt, 6)
         ListView2.Visible = True
         PictureBox1.Visible = True
-        If c1 = True Then
+        If openOnSelect = True Then
             Dim Itemx As PimItem = myContact
             Itemx.ShowDialog()
         End If
@@ -397,9 +397,9 @@ Public Class Form1
     Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         Panel1.Visible = True
         Me.Refresh()
-        ' Shrinking cxx to one slot makes kontakte do a full scan instead of using the
+        ' Shrinking savedPositions to one slot makes kontakte do a full scan instead of using the
         ' contacts.ini positions.
-        ReDim cxx(0)
+        ReDim savedPositions(0)
         kontakte()
     End Sub
 
@@ -544,7 +544,7 @@ Public Class Form1
         Dim countx As Object = ct.Count
         outlook.Dispose()
         If countx <> maxcount Then
-            ReDim cxx(0)
+            ReDim savedPositions(0)
             kontakte()
         End If
     End Sub
@@ -708,8 +708,8 @@ Public Class Form1
             Dim aspect As Object = sourceWidth / sourceHeight
             Dim targetWidth As Object
             Dim targetHeight As Object
-            ' The target is 320x240 when r1 is True, otherwise 72x54.
-            If r1 = True Then
+            ' The target is 320x240 when highResolution is True, otherwise 72x54.
+            If highResolution = True Then
                 targetWidth = 320
                 targetHeight = 240
             Else
@@ -854,7 +854,7 @@ Public Class Form1
         Dim nx As Object = Pfad & "contacts.ini"
         ' contacts.ini holds the item count on the first line, then one collection position per
         ' line, then the contact count of the scan. An empty list writes 0, which readlist turns
-        ' into cxx(0), so the next start does a full scan.
+        ' into savedPositions(0), so the next start does a full scan.
         Writer = System.IO.File.CreateText(nx)
         Writer.WriteLine(itemCount)
         Dim i As Integer
@@ -875,10 +875,10 @@ Public Class Form1
         Reader = System.IO.File.OpenText(nx)
         itemCount = Reader.ReadLine
         Dim i As Integer
-        ' One slot more than the count, so cxx.Length - 1 in kontakte yields the count.
-        ReDim cxx(itemCount)
+        ' One slot more than the count, so savedPositions.Length - 1 in kontakte yields the count.
+        ReDim savedPositions(itemCount)
         For i = 0 To itemCount - 1
-            cxx(i) = Reader.ReadLine
+            savedPositions(i) = Reader.ReadLine
         Next
         maxcount = Reader.ReadLine
         Reader.Close()
@@ -910,7 +910,7 @@ Public Class Form1
         ' list and the image slots.
         myContact.SetPicture("\leer.jpg")
         Me.Refresh()
-        ReDim cxx(0)
+        ReDim savedPositions(0)
         kontakte()
     End Sub
 

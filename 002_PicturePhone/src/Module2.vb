@@ -10,18 +10,18 @@ Module Module2
     ' The program's folder, ending in "\".
     Public Pfad As String
     ' Collection positions read from contacts.ini, one slot more than the saved count.
-    Public cxx() As Integer
+    Public savedPositions() As Integer
     ' The contact count of the last scan, or the one saved with contacts.ini until kontakte runs.
     ' Timer2 compares it with the live count.
     Public maxcount As Integer
     Public app As String
     Public ver As String
     Public exe As String
-    ' The settings: 1 list, 2 symbols; r1 pictures at 320x240 instead of 72x54; c1 the contact's
-    ' dialog opens when it is selected.
+    ' The settings: 1 list, 2 symbols; highResolution pictures at 320x240 instead of 72x54;
+    ' openOnSelect the contact's dialog opens when it is selected.
     Public ansicht As Integer = 1
-    Public r1 As Boolean
-    Public c1 As Boolean
+    Public highResolution As Boolean
+    Public openOnSelect As Boolean
     ' The collection position whose picture Form2 shows, and the number Form4 sends to.
     Public pid As Integer
     Public nrx As String
@@ -31,14 +31,14 @@ Module Module2
     Private ReadOnly dtmfRow() As Integer = {941, 697, 697, 697, 770, 770, 770, 852, 852, 852, 941, 941, 697, 770}
     Private ReadOnly dtmfColumn() As Integer = {1336, 1209, 1336, 1477, 1209, 1336, 1477, 1209, 1336, 1477, 1477, 1209, 1633, 1633}
 
-    ' settings.ini beside the program holds ansicht, r1 and c1, a value a line. A missing file
-    ' keeps the defaults.
+    ' settings.ini beside the program holds ansicht, highResolution and openOnSelect, a value a
+    ' line. A missing file keeps the defaults.
     Sub lesen()
         On Error Resume Next
         Dim Reader As StreamReader = File.OpenText(Pfad & "settings.ini")
         ansicht = Reader.ReadLine
-        r1 = Reader.ReadLine
-        c1 = Reader.ReadLine
+        highResolution = Reader.ReadLine
+        openOnSelect = Reader.ReadLine
         Reader.Close()
     End Sub
 
@@ -46,8 +46,8 @@ Module Module2
         On Error Resume Next
         Dim Writer As StreamWriter = File.CreateText(Pfad & "settings.ini")
         Writer.WriteLine(ansicht)
-        Writer.WriteLine(r1)
-        Writer.WriteLine(c1)
+        Writer.WriteLine(highResolution)
+        Writer.WriteLine(openOnSelect)
         Writer.Close()
     End Sub
 
