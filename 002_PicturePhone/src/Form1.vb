@@ -117,7 +117,6 @@ Public Class Form1
         ' the live count. Timer2 compares the live count with this value every 2000 ms.
         If countx <> maxcount Then ReDim savedPositions(0)
         maxcount = countx
-        Dim msg As Object = Chr(13) & Chr(10)
         Dim text1 As Object
         Dim index1 As Integer, j1 As Object
 
@@ -160,7 +159,7 @@ Public Class Form1
                     ' image. So ImageIndex, the ListView position and the ImageList1 slot stay
                     ' equal, and refreshitem2 relies on this.
                     ix.ImageIndex = ii
-                    Dim oid As String = CType(ct(index1), PimItem).ItemId.ToString
+                    Dim oid As String = ct(index1).ItemId.ToString
                     ' SubItems(1) keeps the contact's position in outlook.Contacts.Items, and the
                     ' other handlers pass it back to Items() to find the contact. SubItems(2)
                     ' keeps its ItemId, which the beam handler writes to oid.ini.
@@ -192,7 +191,7 @@ Public Class Form1
                 ix.Text = text1
                 ImageList1.Images.Add(ct(dx).Picture)
                 ix.ImageIndex = ii
-                Dim oid As String = CType(ct(dx), PimItem).ItemId.ToString
+                Dim oid As String = ct(dx).ItemId.ToString
                 ix.SubItems.Add(dx)
                 ix.SubItems.Add(oid)
             Next index1
@@ -214,8 +213,7 @@ Public Class Form1
         ind = ListView1.SelectedIndices(0)
         position = ListView1.Items(ind).SubItems(1).Text
         myContact = outlook.Contacts.Items(position)
-        Dim Itemx As PimItem = myContact
-        Itemx.ShowDialog()
+        myContact.ShowDialog()
         Me.Refresh()
         PictureBox1.Image = myContact.Picture
         ListView1.Items(ind).Text = myContact.FileAs
@@ -289,8 +287,7 @@ Public Class Form1
         ListView2.Visible = True
         PictureBox1.Visible = True
         If openOnSelect = True Then
-            Dim Itemx As PimItem = myContact
-            Itemx.ShowDialog()
+            myContact.ShowDialog()
         End If
         myContact = Nothing
         outlook.Dispose()
@@ -388,8 +385,7 @@ Public Class Form1
         Dim myContact As New Contact()
         myContact.FileAs = "Neu..."
         outlook.Contacts.Items.Add(myContact)
-        Dim Itemx As PimItem = myContact
-        Itemx.ShowDialog()
+        myContact.ShowDialog()
         Timer2.Enabled = True
     End Sub
 
@@ -449,7 +445,6 @@ Public Class Form1
         Dim countx As Object = ct.Count
         Dim cr As Object
         Dim rest As Object
-        Dim msg As Object = Chr(13) & Chr(10)
         ImageList1.Images.Clear()
         For i = 0 To countx - 1
             cr = (i + 1) * 100 / countx
@@ -609,7 +604,7 @@ Public Class Form1
     End Sub
 
     Private Sub MenuItem16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
-        Dim msg As Object = Chr(13) & Chr(10)
+        Dim msg As Object = vbCrLf
         Dim hf As Object
         If Sprache = 0 Then
             hf = "Das Programm 'filtert' die Kontakte (Outlook) heraus, wo ein Bild hinlegt ist. "
@@ -628,7 +623,7 @@ Public Class Form1
             hf += "Löschen: Achtung! Hier wird der komplette Kontakt aus Outlook gelöscht." & msg & msg
             hf += "Das Programm funktioniert nur auf WM 5 Geräten oder höher. Es ist vorteilhaft ein Pocket PC Phone Edtion Gerät zu verwenden, da man hier Telefonnummern wählen und SMS versenden kann. "
             hf += "Das Programm basiert auf dem .Net Compact Framework 2.0. Auf den ganz neuen Geräten ist dies schon vorhanden und braucht nicht nachinstalliert werden."
-            MsgBoxB(hf, 32, "Hilfe...")
+            MsgBoxB(hf, MsgBoxStyle.Question, "Hilfe...")
         Else
             hf += "The program filtrate the contacts out of Outlook, where is deposit a picture."
             hf += "If you want to show an available contact in this program than open the original."
@@ -648,7 +643,7 @@ Public Class Form1
             hf += "The program is working only on WM 5 devices or higher. We recommend using a Pocket PC Phone Edition, because of dialing telephone numbers and sending SMS."
             hf += "The program is based on .Net Compact Framework 2.0. This exists on the brand-new devices and you needn’t reinstall it."
 
-            MsgBoxB(hf, 32, "Help...")
+            MsgBoxB(hf, MsgBoxStyle.Question, "Help...")
         End If
     End Sub
 
@@ -663,7 +658,6 @@ Public Class Form1
         Dim ind As Object = ListView1.SelectedIndices(0)
         ' pid receives the contact's collection position before Form2 opens.
         pid = ListView1.Items(ind).SubItems(1).Text
-        Dim frm2 As New Form2()
         Form2.ShowDialog()
     End Sub
 
