@@ -53,14 +53,14 @@ Public Class Form1
     End Sub
 
     Sub vgax()
-        Dim g As System.Drawing.Size
+        Dim iconSize As System.Drawing.Size
         ' On VGA the logo becomes 64x64 and the number-type icons 32x32.
         If vga() = True Then
             PictureBox2.Width = 64
             PictureBox2.Height = 64
-            g.Width = 32
-            g.Height = 32
-            ImageList2.ImageSize = g
+            iconSize.Width = 32
+            iconSize.Height = 32
+            ImageList2.ImageSize = iconSize
         End If
     End Sub
 
@@ -330,10 +330,10 @@ Public Class Form1
         If Err.Number Then Exit Sub
         position = ListView1.Items(ind).SubItems(1).Text
         Dim txt As Object = ListView1.Items(ind).Text
-        Dim yj As Object
-        If Sprache = 0 Then yj = MsgBox("Wollen Sie den Eintrag '" & txt & "' wirklich löschen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Löschen...")
-        If Sprache = 1 Then yj = MsgBox("Would you like delete this entry: '" & txt & "' ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete...")
-        If yj = vbNo Then Exit Sub
+        Dim yn As Object
+        If Sprache = 0 Then yn = MsgBox("Wollen Sie den Eintrag '" & txt & "' wirklich löschen?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Löschen...")
+        If Sprache = 1 Then yn = MsgBox("Would you like delete this entry: '" & txt & "' ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Delete...")
+        If yn = vbNo Then Exit Sub
         Power = False
         myContact = outlook.Contacts.Items(position)
         myContact.Delete()
